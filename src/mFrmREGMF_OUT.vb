@@ -113,6 +113,7 @@ Public Class mFrmREGMF_OUT
 
         '//処理開始
 
+        gstrPGMID = mstrPGMID
         gstrAPL_PATH = Application.StartupPath
         gobjCommDB.mstrPATH = gstrAPL_PATH
 
