@@ -19,7 +19,7 @@ Public Class TestForm
     Private ReadOnly mHandled As New HashSet(Of Form)
     Private WithEvents mTimer As New Timer With {.Interval = 50}
 
-    Public Sub New(Optional ByVal str処理店舗 As String = "99999", Optional ByVal sql As String = "")
+    Public Sub New(Optional ByVal str処理店舗 As String = "99999", Optional ByVal sql As String = "", Optional ByVal setup As Action(Of mFrmREGMF_OUT) = Nothing)
         Dim cnn As New OracleConnection(ConnectionString)
         cnn.Open()
         Call New OracleCommand("DELETE FROM REGMF; DELETE FROM TENPOMF;" &
@@ -34,6 +34,7 @@ Public Class TestForm
         xml.Save(SettingFile)
         mTimer.Start()
         Form = New mFrmREGMF_OUT
+        If setup IsNot Nothing Then setup(Form)
         Form.Show()
         Pump()
     End Sub
@@ -50,7 +51,16 @@ Public Class TestForm
 
     ''' <summary>Presses a function key on the keyboard.</summary>
     Public Sub Press(ByVal key As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {New KeyEventArgs(key)})
+        Raise(Form, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    Public Function GridRows() As String()
+        Return Form.dgvBody.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value & "/" & r.Cells(1).Value & "/" & r.Cells(2).Value)).ToArray()
+    End Function
+
+    ''' <summary>Raises a protected On... event method of a control, as the user's action would.</summary>
+    Public Shared Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal e As EventArgs)
+        ctl.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {e})
         Pump()
     End Sub
 
