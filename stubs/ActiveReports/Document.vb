@@ -97,8 +97,8 @@ Namespace DataDynamics.ActiveReports
                         Case "Line"
                             g.DrawLine(Pens.Black, item.Bounds.Left, item.Bounds.Top, item.Bounds.Right, item.Bounds.Bottom)
                         Case Else
-                            Using fnt As New Font(ARDocument.FontFamilyName, item.FontSize, GraphicsUnit.Point)
-                                g.DrawString(item.Text, fnt, Brushes.Black, item.Bounds, New StringFormat With {.Alignment = item.Alignment, .LineAlignment = StringAlignment.Center})
+                            Using fnt As New Font(ARDocument.FontFamilyName, item.FontSize, GraphicsUnit.Pixel)
+                                g.DrawString(item.Text, fnt, Brushes.Black, item.Bounds, New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip) With {.Alignment = item.Alignment, .LineAlignment = StringAlignment.Center})
                             End Using
                     End Select
                 Next
