@@ -150,9 +150,16 @@ Namespace clsCommDB
             Dim cmd As New OracleCommand("SELECT MSG FROM MSGMF WHERE CD BETWEEN :MSG_F AND :MSG_T ORDER BY CD", mcnnMate)
             cmd.Parameters.AddWithValue("MSG_F", intMSG_F)
             cmd.Parameters.AddWithValue("MSG_T", intMSG_T)
-            Dim objMSG As Object = cmd.ExecuteScalar()
-            mstrMsg_1 = If(objMSG Is Nothing, "", objMSG.ToString())
-            Return objMSG IsNot Nothing
+            Return pfcScalar_Text(cmd, mstrMsg_1)
+        End Function
+
+        ''' <summary>
+        ''' Runs cmd and puts its first value into strText, blank when no row comes back.
+        ''' </summary>
+        Public Shared Function pfcScalar_Text(ByVal cmd As OracleCommand, ByRef strText As String) As Boolean
+            Dim objValue As Object = cmd.ExecuteScalar()
+            strText = If(objValue Is Nothing, "", objValue.ToString())
+            Return objValue IsNot Nothing
         End Function
 
     End Class

@@ -43,9 +43,7 @@ Public Class clsRegmf
         cmd.Parameters.AddWithValue("KAISYA", mintKaisya)
         cmd.Parameters.AddWithValue("TENPO", mintTenpo)
         cmd.Parameters.AddWithValue("CD", mintCd)
-        Dim objNM As Object = cmd.ExecuteScalar()
-        mstrRegmf_Name = If(objNM Is Nothing, "", objNM.ToString())
-        Return objNM IsNot Nothing
+        Return clsCommDB.clsCommDB.pfcScalar_Text(cmd, mstrRegmf_Name)
     End Function
 
 End Class

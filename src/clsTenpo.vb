@@ -25,9 +25,7 @@ Public Class clsTenpo
         Dim cmd As New OracleCommand("SELECT NM FROM TENPOMF WHERE KAISYA = :KAISYA AND CD = :CD", mcnnMate)
         cmd.Parameters.AddWithValue("KAISYA", mintKAISYA)
         cmd.Parameters.AddWithValue("CD", mintCD)
-        Dim objNM As Object = cmd.ExecuteScalar()
-        mstrTENPO_Name = If(objNM Is Nothing, "", objNM.ToString())
-        Return objNM IsNot Nothing
+        Return clsCommDB.clsCommDB.pfcScalar_Text(cmd, mstrTENPO_Name)
     End Function
 
 End Class
