@@ -54,6 +54,10 @@ Public Class SearchTests
             t.Press(Keys.F11)
             Assert.True(t.Form.dgvBody.Visible)
             Assert.Equal(1000, t.Form.dgvBody.Rows.Count)
+            t.Press(Keys.F6)
+            Dim strPrint As String = File.ReadAllText(DataDynamics.ActiveReports.Document.Document.PrintFile)
+            Assert.Equal(26, strPrint.Split({"店舗  レジ  レジ名"}, StringSplitOptions.None).Length - 1)
+            Assert.Contains("=== Page 26 ===", strPrint)
         End Using
     End Sub
 

@@ -7,7 +7,6 @@ Imports DataDynamics.ActiveReports.Document
 Namespace DataDynamics.ActiveReports
 
     Public Class ARControl
-        Public Name As String
         Public Left, Top, Width, Height As Single
         Public FontSize As Single
         Public Alignment As StringAlignment
@@ -117,7 +116,6 @@ Namespace DataDynamics.ActiveReports
                 sec.mDocument = Document
                 For Each xmlControl As XElement In xmlSection.Elements
                     Dim ctl As ARControl = CType(Activator.CreateInstance(System.Type.GetType("DataDynamics.ActiveReports." & xmlControl.Name.LocalName)), ARControl)
-                    ctl.Name = xmlControl.@Name
                     ctl.Left = CSng(xmlControl.@Left)
                     ctl.Top = CSng(xmlControl.@Top)
                     ctl.Width = CSng(xmlControl.@Width)
@@ -203,7 +201,7 @@ Namespace DataDynamics.ActiveReports
             End If
             For Each ctl As ARControl In sec.Controls
                 pg.Items.Add(New DrawItem With {.Kind = If(TypeOf ctl Is Line, "Line", "Text"), .Text = ctl.Text,
-                    .Field = ctl.DataField, .FontSize = ctl.FontSize, .Alignment = ctl.Alignment, .Color = Color.Black,
+                    .Field = ctl.DataField, .FontSize = ctl.FontSize, .Alignment = ctl.Alignment,
                     .Bounds = New RectangleF(Document.Margin + ctl.Left, sngY + ctl.Top, ctl.Width, ctl.Height)})
             Next
         End Sub
