@@ -88,7 +88,8 @@ Namespace DataDynamics.ActiveReports
             g.ScaleTransform(96 / 72.0F, 96 / 72.0F)
             For Each pg As Document.Page In mDocument.Pages
                 g.FillRectangle(Brushes.White, 0, 0, mDocument.PageWidth, mDocument.PageHeight)
-                For Each item As Document.DrawItem In pg.Items
+                ' Only the pages in view are drawn.
+                For Each item As Document.DrawItem In If(g.IsVisible(New RectangleF(0, 0, mDocument.PageWidth, mDocument.PageHeight)), pg.Items, New List(Of Document.DrawItem))
                     Select Case item.Kind
                         Case "Fill"
                             Using br As New SolidBrush(item.Color)
