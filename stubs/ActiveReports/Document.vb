@@ -89,20 +89,22 @@ Namespace DataDynamics.ActiveReports
             For Each pg As Document.Page In mDocument.Pages
                 g.FillRectangle(Brushes.White, 0, 0, mDocument.PageWidth, mDocument.PageHeight)
                 ' Only the pages in view are drawn.
-                For Each item As Document.DrawItem In If(g.IsVisible(New RectangleF(0, 0, mDocument.PageWidth, mDocument.PageHeight)), pg.Items, New List(Of Document.DrawItem))
-                    Select Case item.Kind
-                        Case "Fill"
-                            Using br As New SolidBrush(item.Color)
-                                g.FillRectangle(br, item.Bounds)
-                            End Using
-                        Case "Line"
-                            g.DrawLine(Pens.Black, item.Bounds.Left, item.Bounds.Top, item.Bounds.Right, item.Bounds.Bottom)
-                        Case Else
-                            Using fnt As New Font(ARDocument.FontFamilyName, item.FontSize, GraphicsUnit.Pixel)
-                                g.DrawString(item.Text, fnt, Brushes.Black, item.Bounds, New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip) With {.Alignment = item.Alignment, .LineAlignment = StringAlignment.Center})
-                            End Using
-                    End Select
-                Next
+                If g.IsVisible(New RectangleF(0, 0, mDocument.PageWidth, mDocument.PageHeight)) Then
+                    For Each item As Document.DrawItem In pg.Items
+                        Select Case item.Kind
+                            Case "Fill"
+                                Using br As New SolidBrush(item.Color)
+                                    g.FillRectangle(br, item.Bounds)
+                                End Using
+                            Case "Line"
+                                g.DrawLine(Pens.Black, item.Bounds.Left, item.Bounds.Top, item.Bounds.Right, item.Bounds.Bottom)
+                            Case Else
+                                Using fnt As New Font(ARDocument.FontFamilyName, item.FontSize, GraphicsUnit.Pixel)
+                                    g.DrawString(item.Text, fnt, Brushes.Black, item.Bounds, New StringFormat(StringFormatFlags.NoWrap Or StringFormatFlags.NoClip) With {.Alignment = item.Alignment, .LineAlignment = StringAlignment.Center})
+                                End Using
+                        End Select
+                    Next
+                End If
                 g.TranslateTransform(0, mDocument.PageHeight + 10)
             Next
         End Sub
