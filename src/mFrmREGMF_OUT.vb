@@ -119,14 +119,14 @@ Public Class mFrmREGMF_OUT
 
         If gobjCommDB.pfc共通開始() = False Then
             MsgBox("プログラム開始できませんでした。強制終了いたします。")
-            Exit Sub
+            End
         End If
 
         '//DBオープン処理
         If mcnnMate.State = ConnectionState.Closed Then
             If gobjCommDB.pfcDBOpen() = False Then
                 MsgBox("データベースに接続できませんでした。強制終了いたします。")
-                Exit Sub
+                End
             End If
         Else
             gobjCommDB.mcnnMate = mcnnMate
@@ -523,12 +523,12 @@ Public Class mFrmREGMF_OUT
                 '//SQL文作成
                 If gintIni処理店舗 = 99999 Then
 
-                    ' The ranges are read from the boxes each time the SQL is built. CInt of an
-                    ' empty box raises an error.
-                    mintTENPO_F = CInt(txtinPnl1_F.Text)
-                    mintTENPO_T = CInt(txtinPnl1_T.Text)
-                    mintCD_F = CInt(txtinPnl2_F.Text)
-                    mintCD_T = CInt(txtinPnl2_T.Text)
+                    ' The ranges are read from the boxes each time the SQL is built. An empty box
+                    ' reads as 0.
+                    mintTENPO_F = CInt(Val(txtinPnl1_F.Text))
+                    mintTENPO_T = CInt(Val(txtinPnl1_T.Text))
+                    mintCD_F = CInt(Val(txtinPnl2_F.Text))
+                    mintCD_T = CInt(Val(txtinPnl2_T.Text))
                     '//
                 Else
                     '//
@@ -537,8 +537,8 @@ Public Class mFrmREGMF_OUT
                     ' are ignored.
                     mintTENPO_F = intTENPO
                     mintTENPO_T = intTENPO
-                    mintCD_F = CInt(txtinPnl2_F.Text)
-                    mintCD_T = CInt(txtinPnl2_T.Text)
+                    mintCD_F = CInt(Val(txtinPnl2_F.Text))
+                    mintCD_T = CInt(Val(txtinPnl2_T.Text))
 
                 End If
                 mstrSQL_Main = mstrSQL_Main & " SELECT "
@@ -885,8 +885,8 @@ Public Class mFrmREGMF_OUT
             ElseIf gDBTable.Rows.Count >= 1000 Then                 '//対象データ　１０００行オーバー
 
                 ' The warning appears at 1000 rows or more. The count is padded to seven digits,
-                ' so 1234 shows as 0001234. Answering No resets the screen, and the function
-                ' returns False.
+                ' so 1234 shows as 0001234. Answering No clears the count, so print, PDF and CSV
+                ' find no data, resets the screen, and the function returns False.
                 If MsgBoxResult.Yes <> MsgBox("対象データが多すぎます。" & vbCrLf _
                           & vbCrLf _
                           & "抽出データ数は  : " & Format(gDBTable.Rows.Count, "0000000") & vbCrLf _
@@ -894,6 +894,7 @@ Public Class mFrmREGMF_OUT
                           & vbCrLf _
                           & "このまま表示しますか？？  ", MsgBoxStyle.YesNo, "！！警告！！") Then
 
+                    mdecRec_Cnt = 0
                     subProc_Cancel()
                     Exit Function
 
@@ -1437,9 +1438,9 @@ Public Class mFrmREGMF_OUT
 
         Dim strNM As String = Nothing
 
-        fncTENPO_GetNM(CInt(txtinPnl1_F.Text), strNM)
+        fncTENPO_GetNM(CInt(Val(txtinPnl1_F.Text)), strNM)
         '
-        txtinPnl1_F.Text = Format(CInt(txtinPnl1_F.Text), "####0")
+        txtinPnl1_F.Text = Format(CInt(Val(txtinPnl1_F.Text)), "####0")
         lblinPnl1_F.Text = strNM
 
     End Sub
@@ -1450,9 +1451,9 @@ Public Class mFrmREGMF_OUT
         Dim F As Integer
         Dim T As Integer
 
-        fncTENPO_GetNM(CInt(txtinPnl1_T.Text), strNM)
+        fncTENPO_GetNM(CInt(Val(txtinPnl1_T.Text)), strNM)
         '
-        txtinPnl1_T.Text = Format(CInt(txtinPnl1_T.Text), "####0")
+        txtinPnl1_T.Text = Format(CInt(Val(txtinPnl1_T.Text)), "####0")
         lblinPnl1_T.Text = strNM
 
         F = CInt(txtinPnl1_F.Text)
@@ -1507,9 +1508,9 @@ Public Class mFrmREGMF_OUT
 
         Dim strNM As String = Nothing
 
-        fncREGMF_GetNM(CInt(txtinPnl2_F.Text), strNM)
+        fncREGMF_GetNM(CInt(Val(txtinPnl2_F.Text)), strNM)
         '
-        txtinPnl2_F.Text = Format(CInt(txtinPnl2_F.Text), "####0")
+        txtinPnl2_F.Text = Format(CInt(Val(txtinPnl2_F.Text)), "####0")
         lblinPnl2_F.Text = strNM
 
     End Sub
@@ -1520,9 +1521,9 @@ Public Class mFrmREGMF_OUT
         Dim F As Integer
         Dim T As Integer
 
-        fncREGMF_GetNM(CInt(txtinPnl2_T.Text), strNM)
+        fncREGMF_GetNM(CInt(Val(txtinPnl2_T.Text)), strNM)
         '
-        txtinPnl2_T.Text = Format(CInt(txtinPnl2_T.Text), "####0")
+        txtinPnl2_T.Text = Format(CInt(Val(txtinPnl2_T.Text)), "####0")
         lblinPnl2_T.Text = strNM
 
         F = CInt(txtinPnl2_F.Text)

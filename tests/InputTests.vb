@@ -33,6 +33,9 @@ Public Class InputTests
             TestForm.Pump()
             Assert.Equal("", t.Form.lblinPnl1_T.Text)
             Assert.Single(t.Messages)
+            t.Form.txtinPnl1_F.Text = ""
+            TestForm.Raise(t.Form.txtinPnl1_F, "OnLostFocus", EventArgs.Empty)
+            Assert.Equal({"0", ""}, {t.Form.txtinPnl1_F.Text, t.Form.lblinPnl1_F.Text})
         End Using
     End Sub
 

@@ -41,6 +41,9 @@ Public Class SearchTests
             t.Press(Keys.F5)
             Assert.Null(t.Viewed)
             Assert.Equal(2, t.Messages.Count)
+            t.Form.txtinPnl2_F.Text = ""
+            Search(t, True, True, "")
+            Assert.Equal({"2/1/駅前レジ１"}, t.GridRows())
         End Using
     End Sub
 
