@@ -690,7 +690,7 @@ Public Class mFrmREGMF_OUT
         NnsTxtSearch.Focus()
     End Sub
 
-    Private Sub rdbKana_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbNm.CheckedChanged
+    Private Sub rdbNm_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbNm.CheckedChanged
         pnlCd_Kana_Ctrl()
         NnsTxtSearch.Focus()
     End Sub
@@ -1192,7 +1192,7 @@ Public Class mFrmREGMF_OUT
         subOutData_Set()
     End Sub
 
-    Private Sub dgvSIRKRT_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvBody.CellContentClick
+    Private Sub dgvbody_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvBody.CellContentClick
         If e.ColumnIndex = 0 Then
             subOutData_Set()
         End If
@@ -1409,7 +1409,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub cboinPnl1_F_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_F.SelectionChangeCommitted
+    Private Sub cboinPnl1_F_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_F.SelectionChangeCommitted
 
         Dim drv As DataRow
         ' SelectedIndex is used as a row index, which works because the combo's DataSource is this
@@ -1424,7 +1424,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub cboinPnl1_T_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_T.SelectionChangeCommitted
+    Private Sub cboinPnl1_T_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_T.SelectionChangeCommitted
 
         Dim drv As DataRow
         drv = gdtbTENPO.Rows(cboinPnl1_T.SelectedIndex)
@@ -1434,7 +1434,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub txtinPnl1_F_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl1_F.LostFocus
+    Private Sub txtinPnl1_F_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl1_F.LostFocus
 
         Dim strNM As String = Nothing
 
@@ -1445,7 +1445,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub txtinPnl1_T_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl1_T.LostFocus
+    Private Sub txtinPnl1_T_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl1_T.LostFocus
 
         Dim strNM As String = Nothing
         Dim F As Integer
@@ -1481,7 +1481,7 @@ Public Class mFrmREGMF_OUT
 
     End Function
 
-    Private Sub cboinPnl2_F_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_F.SelectionChangeCommitted
+    Private Sub cboinPnl2_F_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_F.SelectionChangeCommitted
 
         Dim drv As DataRow
         drv = gdtbREGMF.Rows(cboinPnl2_F.SelectedIndex)
@@ -1493,7 +1493,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub cboinPnl2_T_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_T.SelectionChangeCommitted
+    Private Sub cboinPnl2_T_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_T.SelectionChangeCommitted
 
         Dim drv As DataRow
         drv = gdtbREGMF.Rows(cboinPnl2_T.SelectedIndex)
@@ -1504,7 +1504,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub txtinPnl2_F_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl2_F.LostFocus
+    Private Sub txtinPnl2_F_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl2_F.LostFocus
 
         Dim strNM As String = Nothing
 
@@ -1515,7 +1515,7 @@ Public Class mFrmREGMF_OUT
 
     End Sub
 
-    Private Sub txtinPnl2_T_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl2_T.LostFocus
+    Private Sub txtinPnl2_T_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinPnl2_T.LostFocus
 
         Dim strNM As String = Nothing
         Dim F As Integer
