@@ -319,13 +319,8 @@ Public Class RptRegmf_Out
     '   各行のデータ実行(印刷)開始時に実行される。
     '   =======================================================================
 
-    Private Sub RptRegmf_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
-        Dim wintMAX As Integer          'カラム数
-        Dim wintCnt As Integer
+    Private Sub RptRegmf_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
         Dim datDataRow As DataRow
-
-        wintMAX = gDBTable.Columns.Count
-        wintCnt = 0
 
         ' Equivalent to mintI >= row count. With an empty table the first call sets EOF, and no
         ' detail is printed.
