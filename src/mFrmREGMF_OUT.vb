@@ -481,7 +481,6 @@ Public Class mFrmREGMF_OUT
         gobjCommDB.mstrCSV_Write_Filter = "PDFファイル(*.pdf)|*.PDF"             'デフォルト
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".PDF"
         gobjCommDB.pfcCSV_Write_Main()
-        Dim strFILE_NAME As String = gobjCommDB.mstrCSV_Write_File_Name
         Dim intFILE_INF As Integer = gobjCommDB.mintCSV_Write_Status   'ステータス
 
         '// ステータス（0:書込み終了、1:書込みキャンセル、2:ＣＳＶファイルではない（書込みキャンセル）、9:エラー発生（書込みキャンセル））
@@ -786,13 +785,12 @@ Public Class mFrmREGMF_OUT
         Fkey(F選択) = False
         '// 処理選択店舗
         If gintIni処理店舗 = 99999 Then
-            ' A reset keeps the fixed store and restores only the register range.
             txtinPnl1_F.Text = CStr(0)
             txtinPnl1_T.Text = CStr(99999)
             txtinPnl2_F.Text = CStr(0)
             txtinPnl2_T.Text = CStr(9999)
         Else
-            Dim intTENPO As Integer = gintIni処理店舗
+            ' A reset keeps the fixed store and restores only the register range.
             txtinPnl2_F.Text = CStr(0)
             txtinPnl2_T.Text = CStr(9999)
         End If
@@ -863,7 +861,6 @@ Public Class mFrmREGMF_OUT
     '	-----------------------------------------------------------------------------------------------
     Private Function fcGet_Exec() As Boolean
 
-        Dim rtn As Boolean = False
         ' Repaints the form before the query blocks the UI thread.
         Me.Refresh()                        '読み込みを待つ
         If gobjRegmf.fncSQL_DataTable_EXEC(mstrSQL) = True Then                 '//DBOpen
@@ -936,7 +933,6 @@ Public Class mFrmREGMF_OUT
         Dim intCou As Integer
         Dim intRtn As Integer
         Dim col2 As New DataGridViewTextBoxColumn
-        Dim col3 As New DataGridViewButtonColumn
 
         '//項目設定
         For intRtn = dgvBody.Columns.Count - 1 To 0 Step -1
@@ -1237,7 +1233,6 @@ Public Class mFrmREGMF_OUT
         gobjCommDB.mstrCSV_Write_Filter = "CSVファイル(*.csv)|*.CSV"             'デフォルト
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".CSV"
         gobjCommDB.pfcCSV_Write_Main()
-        Dim strFILE_NAME As String = gobjCommDB.mstrCSV_Write_File_Name
         Dim intFILE_INF As Integer = gobjCommDB.mintCSV_Write_Status   'ステータス
 
         '// ステータス（0:書込み終了、1:書込みキャンセル、2:ＣＳＶファイルではない（書込みキャンセル）、9:エラー発生（書込みキャンセル））
@@ -1340,7 +1335,6 @@ Public Class mFrmREGMF_OUT
 
     Private Sub subGetTENPONM()
 
-        Dim strSQL As String = ""
         Dim Column(0) As DataColumn
 
         ' The global table keeps its columns between calls, so they are added only once. CD is the
@@ -1360,7 +1354,6 @@ Public Class mFrmREGMF_OUT
 
     Private Sub subGetREGMFNM(ByVal intCD As Integer)
 
-        Dim strSQL As String = ""
         Dim Column(0) As DataColumn
 
         If gdtbREGMF.Columns.Count = 0 Then
@@ -1474,7 +1467,7 @@ Public Class mFrmREGMF_OUT
 
         With gobjTenpo
             .mintKAISYA = gintIni会社
-            .mintCD = CInt(intCD)
+            .mintCD = intCD
             blnRTN = .fncTENPO_Check
             strNM = gobjTenpo.mstrTENPO_Name
         End With
@@ -1543,7 +1536,7 @@ Public Class mFrmREGMF_OUT
         With gobjRegmf
             .mintKaisya = gintIni会社
             .mintTenpo = gintIni処理店舗
-            .mintCd = CInt(intCD)
+            .mintCd = intCD
             blnRTN = .fncRegmf_Check
             strNM = gobjRegmf.mstrRegmf_Name
         End With
